@@ -62,10 +62,7 @@ Public Class Setup
             Dim spath As String = Application.StartupPath
             Dim r As StreamReader = New StreamReader(spath & "\setup.ini")
             line = r.ReadLine()
-            ' Comparing a String with Nothing treats Nothing as an empty string, so reading stops
-            ' at the first blank line as well as at end of file, and keys after a blank line are
-            ' never read.
-            While line <> Nothing
+            While line IsNot Nothing
                 arrayline = Split(line, "=")
                 ' Only the start of the key is compared, so a key such as "ProviderName" also sets
                 ' provider; Like with no wildcards acts as a plain equality test here.
