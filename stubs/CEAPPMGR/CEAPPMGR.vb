@@ -15,9 +15,10 @@ Module CEAppManager
             Dim component As String = IniValue(ini, "CEAppManager", "Component")
             Dim device As String = Path.Combine(Path.GetDirectoryName(self), "device")
             Directory.CreateDirectory(device)
-            For Each cab As String In IniValue(ini, component, "CabFiles").Split(","c)
-                File.Copy(Path.Combine(Path.GetDirectoryName(ini), cab.Trim()), Path.Combine(device, cab.Trim()), True)
-                Console.WriteLine("Installed " & cab.Trim() & " on the device")
+            For Each listed As String In IniValue(ini, component, "CabFiles").Split(","c)
+                Dim cab As String = listed.Trim()
+                File.Copy(Path.Combine(Path.GetDirectoryName(ini), cab), Path.Combine(device, cab), True)
+                Console.WriteLine("Installed " & cab & " on the device")
             Next
             Return 0
         Catch ex As Exception
