@@ -105,9 +105,9 @@ Public Class Setup
             eulatxt.Text = line
             x.Close()
 
-            ' Example: C:\Mgr\CEAPPMGR.EXE "C:\Setup\app.ini", where only the package path is
-            ' quoted.
-            cemgr_arg = CEMgrLoc & " """ & Application.StartupPath & "\" & cefile & """"
+            ' Example: "C:\Mgr\CEAPPMGR.EXE" "C:\Setup\app.ini"; both paths are quoted, so a space in
+            ' either stays part of that path.
+            cemgr_arg = """" & CEMgrLoc & """ """ & Application.StartupPath & "\" & cefile & """"
         Catch ex As Exception
             MsgBox("There has been an error: " & ex.Message)
         End Try
