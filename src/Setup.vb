@@ -42,6 +42,7 @@ Public Class Setup
                 CEAMReg = Registry.LocalMachine.OpenSubKey("software\\Microsoft\\Windows\\CurrentVersion\\App Paths\\CEAPPMGR.EXE", False)
                 ' The default value holds the full path of the manager executable.
                 item = CType(CEAMReg.GetValue(""), String)
+                CEAMReg.Close()
                 CEMgrLoc = item
                 folder = Path.GetDirectoryName(item)
                 Directory.SetCurrentDirectory(folder)
