@@ -61,34 +61,34 @@ Public Class Setup
             Dim arrayline
             'reading setup ini
             Dim spath As String = Application.StartupPath
-            Dim r As StreamReader = New StreamReader(spath & "\setup.ini")
-            line = r.ReadLine()
-            While line IsNot Nothing
-                arrayline = Split(line, "=")
-                ' Only the start of the key is compared, so a key such as "ProviderName" also sets
-                ' provider; Like with no wildcards acts as a plain equality test here.
-                If Microsoft.VisualBasic.Left(LCase(arrayline(0)), 8) Like LCase("provider") Then
-                    provider = Trim(arrayline(1))
-                End If
-                If Microsoft.VisualBasic.Left(LCase(arrayline(0)), 7) Like LCase("version") Then
-                    version = Trim(arrayline(1))
-                End If
-                If Microsoft.VisualBasic.Left(LCase(arrayline(0)), 7) Like LCase("Program") Then
-                    appname = Trim(arrayline(1))
-                End If
-                If Microsoft.VisualBasic.Left(LCase(arrayline(0)), 6) Like LCase("Readme") Then
-                    readme = Trim(arrayline(1))
-                End If
-                If Microsoft.VisualBasic.Left(LCase(arrayline(0)), 4) Like LCase("EULA") Then
-                    eula = Trim(arrayline(1))
-                End If
-                If Microsoft.VisualBasic.Left(LCase(arrayline(0)), 6) Like LCase("CEFile") Then
-                    cefile = Trim(arrayline(1))
-                End If
-
+            Using r As StreamReader = New StreamReader(spath & "\setup.ini")
                 line = r.ReadLine()
-            End While
-            r.Close()
+                While line IsNot Nothing
+                    arrayline = Split(line, "=")
+                    ' Only the start of the key is compared, so a key such as "ProviderName" also sets
+                    ' provider; Like with no wildcards acts as a plain equality test here.
+                    If Microsoft.VisualBasic.Left(LCase(arrayline(0)), 8) Like LCase("provider") Then
+                        provider = Trim(arrayline(1))
+                    End If
+                    If Microsoft.VisualBasic.Left(LCase(arrayline(0)), 7) Like LCase("version") Then
+                        version = Trim(arrayline(1))
+                    End If
+                    If Microsoft.VisualBasic.Left(LCase(arrayline(0)), 7) Like LCase("Program") Then
+                        appname = Trim(arrayline(1))
+                    End If
+                    If Microsoft.VisualBasic.Left(LCase(arrayline(0)), 6) Like LCase("Readme") Then
+                        readme = Trim(arrayline(1))
+                    End If
+                    If Microsoft.VisualBasic.Left(LCase(arrayline(0)), 4) Like LCase("EULA") Then
+                        eula = Trim(arrayline(1))
+                    End If
+                    If Microsoft.VisualBasic.Left(LCase(arrayline(0)), 6) Like LCase("CEFile") Then
+                        cefile = Trim(arrayline(1))
+                    End If
+
+                    line = r.ReadLine()
+                End While
+            End Using
 
             Me.Text = appname
             Label1.Text = "Installation"
