@@ -144,9 +144,9 @@ Public Class Setup
 
     Private Sub finishcmd_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles finishcmd.Click
         Try
-            ' Style 2 starts the manager minimized with focus, and Shell returns without waiting,
-            ' so the final page appears before the manager has finished.
-            Shell(cemgr_arg, 2)
+            ' The manager starts minimized with focus, and Shell returns without waiting, so the
+            ' final page appears before the manager has finished.
+            Shell(cemgr_arg, AppWinStyle.MinimizedFocus)
             closecmd.Top = 312
             closecmd.Left = 416
 
