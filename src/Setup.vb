@@ -100,11 +100,11 @@ Public Class Setup
             readmetxt.Text = line
             sr.Close()
 
-            Dim x As StreamReader
-            x = New StreamReader(spath & "\" & eula)
-            line = x.ReadToEnd()
+            Dim eulareader As StreamReader
+            eulareader = New StreamReader(spath & "\" & eula)
+            line = eulareader.ReadToEnd()
             eulatxt.Text = line
-            x.Close()
+            eulareader.Close()
 
             ' Example: "C:\Mgr\CEAPPMGR.EXE" "C:\Setup\app.ini"; both paths are quoted, so a space in
             ' either stays part of that path.
