@@ -38,8 +38,7 @@ Public Class Setup
         Dim folder
         Try
             Try
-                ' VB strings have no escapes, so each \\ in this literal is two characters.
-                CEAMReg = Registry.LocalMachine.OpenSubKey("software\\Microsoft\\Windows\\CurrentVersion\\App Paths\\CEAPPMGR.EXE", False)
+                CEAMReg = Registry.LocalMachine.OpenSubKey("software\Microsoft\Windows\CurrentVersion\App Paths\CEAPPMGR.EXE", False)
                 ' The default value holds the full path of the manager executable.
                 item = CType(CEAMReg.GetValue(""), String)
                 CEAMReg.Close()

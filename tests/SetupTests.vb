@@ -4,7 +4,7 @@
 Public Class SetupTests
     ' Written as Setup_Load writes it: Mono caches a key under the name that opened it, so only this
     ' name drops the key that the wizard reads.
-    Private Const ManagerKey As String = "software\\Microsoft\\Windows\\CurrentVersion\\App Paths\\CEAPPMGR.EXE"
+    Private Const ManagerKey As String = "software\Microsoft\Windows\CurrentVersion\App Paths\CEAPPMGR.EXE"
     Private ReadOnly folder As String = Application.StartupPath
 
     Private Shared Function Find(ByVal form As Form, ByVal name As String) As Control
